@@ -1,6 +1,5 @@
 Imports System.Xml
 Imports System.IO
-Imports System.String
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -6,13 +6,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "DECLARATIONS"
-    Public Declare Auto Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Public Declare Auto Function ReleaseCapture Lib "user32.dll" () As Boolean
-    Public Declare Auto Function FindWindow Lib "USER32.DLL" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
-    Public Declare Auto Function SetForegroundWindow Lib "USER32.DLL" (ByVal hWnd As IntPtr) As Boolean
 #End Region
 #Region "DLL IMPORTS"
-    Const WM_NCLBUTTONDOWN As Int32 = &HA1
 #End Region
 #Region "DECLARE LANGUAGES"
 #End Region
