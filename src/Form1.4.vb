@@ -99,13 +99,14 @@ Partial Public Class Form1
     Private Sub lbMyPlaylists_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbMyPlaylists.MouseClick
         ' Middle click toggles the "*" mark. The new text is inserted at the old item's index, and
         ' then the old item is removed, so the entry keeps its place in the list.
+        Dim oldname As Object = lbMyPlaylists.SelectedItem
         If e.Button() = Windows.Forms.MouseButtons.Middle AndAlso lbMyPlaylists.SelectedItem IsNot Nothing Then
             If Mid(lbMyPlaylists.SelectedItem, 1, 1) = "*" Then
                 lbMyPlaylists.Items.Insert(lbMyPlaylists.Items.IndexOf(lbMyPlaylists.SelectedItem), Mid(lbMyPlaylists.SelectedItem, 2, lbMyPlaylists.SelectedItem.ToString.Length))
             Else
                 lbMyPlaylists.Items.Insert(lbMyPlaylists.Items.IndexOf(lbMyPlaylists.SelectedItem), "*" & lbMyPlaylists.SelectedItem)
             End If
-            lbMyPlaylists.Items.Remove(lbMyPlaylists.SelectedItem)
+            lbMyPlaylists.Items.Remove(oldname)
         End If
     End Sub
 
@@ -216,6 +217,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim newname
+        Dim oldname As Object = lbMyPlaylists.SelectedItem
 
 
         If lbMyPlaylists.SelectedItems.Count > 0 Then
@@ -225,7 +227,7 @@ Partial Public Class Form1
                 newname = "*" & lbMyPlaylists.SelectedItem
             End If
             lbMyPlaylists.Items.Insert(lbMyPlaylists.Items.IndexOf(lbMyPlaylists.SelectedItem), newname)
-            lbMyPlaylists.Items.Remove(lbMyPlaylists.SelectedItem)
+            lbMyPlaylists.Items.Remove(oldname)
             ' Removing the selected item clears the selection, so the toggled entry is selected
             ' again here. That reloads the playlist.
             lbMyPlaylists.SelectedItem = lbMyPlaylists.Items(lbMyPlaylists.Items.IndexOf(newname))
