@@ -141,7 +141,7 @@ Partial Public Class Form1
                 .WriteStartElement("body")
                 .WriteStartElement("seq")
                 While i < (Playlist.Count - 1)
-                    If CurrentPlaylist(i) <> "$empty" And CurrentPlaylist(i) <> "" Then
+                    If Playlist(i) <> "$empty" And Playlist(i) <> "" Then
                         .WriteStartElement("media")
                         .WriteAttributeString("src", Playlist(i))
                         .WriteEndElement()      ' </media>

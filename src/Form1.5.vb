@@ -136,7 +136,7 @@ Partial Public Class Form1
 
         If FileIO.FileSystem.FileExists(System.IO.Path.Combine(playlistPath, txCurrentPlaylist.Text)) = False Then
             NumTagesSongs = -1
-        ElseIf Filetype = ".wpl" Then
+        ElseIf Path.GetExtension(txCurrentPlaylist.Text) = ".wpl" Then
 
             Try
                 ' With no XmlResolver, the reader does not fetch external DTDs or entities
@@ -208,7 +208,7 @@ eof:                'Close the reader
             Catch ex As Exception
                 NumTagesSongs = -1
             End Try
-        ElseIf Filetype = ".m3u" Then
+        ElseIf Path.GetExtension(txCurrentPlaylist.Text) = ".m3u" Then
             ' Not inside a Try. A read failure ends DoWork, and BackgroundWorker passes the
             ' exception to RunWorkerCompleted in e.Error.
             Dim allLinesM3U() As String = System.IO.File.ReadAllLines(System.IO.Path.Combine(playlistPath, txCurrentPlaylist.Text))

@@ -195,7 +195,7 @@ Public Class formSettings
         OpenFileDialog1.DefaultExt = "exe"
         OpenFileDialog1.Filter = Form1.sApplications(Form1.language) + "|*.exe"
         OpenFileDialog1.FileName = txVideoPlayer.Text
-        OpenFileDialog1.Title = "Form1.sChooseVideoPlayer(Form1.language)"
+        OpenFileDialog1.Title = Form1.sChooseVideoPlayer(Form1.language)
         OpenFileDialog1.ShowDialog()
         txVideoPlayer.Text = OpenFileDialog1.FileName
 
