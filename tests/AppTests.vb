@@ -37,11 +37,17 @@ Public MustInherit Class AppTests
         Directory.Delete(Dir, True)
     End Sub
 
-    ''' <summary>Shows Form1 and lets Load and Shown run.</summary>
-    Protected Sub StartProgram(ParamArray iniLines() As String)
+    ''' <summary>Shows Form1 and lets Load and Shown run; iniLines are added to the INI file first.</summary>
+    Protected Sub StartProgram(ByVal ParamArray iniLines() As String)
         If iniLines.Length > 0 Then File.AppendAllLines(IniFile, iniLines)
         Main.Show()
         Application.DoEvents()
+    End Sub
+
+    Protected Sub Restart()
+        Main.Close()
+        Main.Dispose()
+        StartProgram()
     End Sub
 
     ''' <summary>Writes a file, and its folder, under the test's output folder; returns its path.</summary>
@@ -59,6 +65,11 @@ Public MustInherit Class AppTests
     ''' <summary>The media src of a .wpl file.</summary>
     Protected Function WplSongs(ByVal filePath As String) As String()
         Return Xml.Linq.XDocument.Load(filePath).Descendants("media").Select(Function(m) m.Attribute("src").Value).ToArray
+    End Function
+
+    ''' <summary>The names the song list shows.</summary>
+    Protected Function Songs() As String()
+        Return Main.lbCurrentPlaylist.Items.Cast(Of String).ToArray
     End Function
 
     ''' <summary>
@@ -104,7 +115,7 @@ Public MustInherit Class AppTests
         Dim button As Button = controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
         If button Is Nothing And field IsNot Nothing Then field.Text = text
         If button Is Nothing Then button = controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK" Or b.Text = ">")
-        button.PerformClick()
+        If button Is Nothing Then box.Close() Else button.PerformClick()
     End Sub
 
     Private Function AllControls(ByVal parent As Control) As List(Of Control)
@@ -114,6 +125,23 @@ Public MustInherit Class AppTests
             found.AddRange(AllControls(child))
         Next
         Return found
+    End Function
+
+    ''' <summary>Raises a control's event as a key or the mouse would, through its On... method.</summary>
+    Protected Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
+        target.GetType.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {args})
+    End Sub
+
+    Protected Sub Press(ByVal target As Control, ByVal key As Keys)
+        Raise(target, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Protected Sub Drop(ByVal target As Control, ByVal ParamArray files() As String)
+        Raise(target, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+    End Sub
+
+    Protected Function Mouse(ByVal button As MouseButtons, Optional ByVal clicks As Integer = 1) As MouseEventArgs
+        Return New MouseEventArgs(button, clicks, 0, 0, 0)
     End Function
 
     ''' <summary>Waits, with the message loop running, until the export's worker is done.</summary>
