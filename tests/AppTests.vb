@@ -68,7 +68,7 @@ Public MustInherit Class AppTests
     End Function
 
     ''' <summary>The names the song list shows.</summary>
-    Protected Function Songs() As String()
+    Protected Function SongList() As String()
         Return Main.lbCurrentPlaylist.Items.Cast(Of String).ToArray
     End Function
 

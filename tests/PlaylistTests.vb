@@ -34,7 +34,7 @@ Public Class PlaylistTests
 
         Main.lbMyPlaylists.SelectedItem = "rock.m3u"
 
-        CollectionAssert.AreEqual({"a.mp3", "!  b.mp3"}, Songs)
+        CollectionAssert.AreEqual({"a.mp3", "!  b.mp3"}, SongList)
         Assert.AreEqual("2", Main.txNumSongs.Text)
     End Sub
 
@@ -127,7 +127,7 @@ Public Class PlaylistTests
 
         CollectionAssert.AreEqual({"Delete Playlist rock.m3u?", "Delete Playlist rock.m3u?"}, Boxes)
         Assert.IsFalse(File.Exists(Path.Combine(Dir, "rock.m3u")))
-        CollectionAssert.IsEmpty(Songs)
+        CollectionAssert.IsEmpty(SongList)
         CollectionAssert.IsEmpty(Main.lbMyPlaylists.Items)
     End Sub
 
