@@ -109,7 +109,7 @@ Public MustInherit Class AppTests
         Dim field As TextBox = controls.OfType(Of TextBox).FirstOrDefault
         If message IsNot Nothing Then
             Boxes.Add(CStr(message.GetValue(box)))
-        Else
+        ElseIf field IsNot Nothing Then
             Boxes.Add(String.Join(" ", controls.OfType(Of Label).Select(Function(l) l.Text)))
         End If
         Dim button As Button = controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
