@@ -87,11 +87,9 @@ Public MustInherit Class AppTests
                     If Not box.Modal OrElse handled.Contains(box) Then Continue For
                     handled.Add(box)
                     Dim answer As Object = If(queue.Count > 0, queue.Dequeue, "OK")
-                    If TypeOf answer Is Action(Of Form) Then
-                        CType(answer, Action(Of Form)).Invoke(box)
-                    Else
-                        AnswerBox(box, CStr(answer))
-                    End If
+                    Dim reply As Action(Of Form) = If(TryCast(answer, Action(Of Form)), Sub(b) AnswerBox(b, CStr(answer)))
+                    ' A box that the export's worker thread opened is answered on that thread.
+                    If box.InvokeRequired Then box.BeginInvoke(reply, box) Else reply(box)
                 Next
             End Sub
         timer.Start()

@@ -52,7 +52,7 @@ Public Class SongTests
         MakeFile("rock.m3u", String.Join(vbLf, MakeFile("music/Foo_Bar-01.mp3"), MakeFile("music/Rock & Roll+.mp3"), MakeFile("music/other.mp3")))
         StartProgram()
 
-        Main.txFilter.Text = "BAR 01"
+        Main.txFilter.Text = "FOO BAR-01"
         CollectionAssert.AreEqual({"Foo_Bar-01.mp3"}, SongList)
         Assert.IsTrue(Main.btClearFilter.Visible)
         Main.txFilter.Text = "rock.roll"
