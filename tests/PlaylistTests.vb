@@ -146,7 +146,6 @@ Public Class PlaylistTests
     End Sub
 
     <Test> Public Sub DroppedPlaylistsAreCopiedIntoTheFolder()
-        Dim elsewhere As String = Path.Combine(Dir, "elsewhere")
         StartProgram()
 
         Drop(Main.lbMyPlaylists, MakeFile("elsewhere/rock.m3u"), MakeFile("elsewhere/notes.txt"), MakeFile("elsewhere/jazz.wpl", Wpl()))
