@@ -597,6 +597,7 @@ Partial Public Class Form1
                 'prüfen ob datei vorhanden
                 If Not System.IO.File.Exists(CurrentPlaylist(i)) Then
                     'ordner lw geändert? vorhandenen dateien prüfen
+                    j = 0
                     While j < existing.Count
                         If System.IO.File.Exists(existing(j) + Mid(CurrentPlaylist(i), 3, CurrentPlaylist(i).Length)) Then
                             AnswerYesNo = MessageBox.Show(sChangeRootDirFrom(language) + " " + Path.GetPathRoot(CurrentPlaylist(i)) + " " + sTo(language) + " " & existing(j) + "?", sFileNotFound(language), MessageBoxButtons.YesNo, MessageBoxIcon.Question)

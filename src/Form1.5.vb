@@ -384,6 +384,7 @@ eof:                'Close the reader
         Try
             While CurrentPlaylist.Count - 1 > i
                 If Not File.Exists(CurrentPlaylist(i)) Then
+                    i2 = 0
                     While i2 < AllDrives.Count
                         If File.Exists(AllDrives(i2) & Mid(CurrentPlaylist(i), 3, CurrentPlaylist(i).Length)) Then
                             Dim res = CType(MessageBox.Show(sChangeRootDirFrom(language) & " " & Path.GetPathRoot(CurrentPlaylist(i)) & " " & sTo(language) & " " & AllDrives(i2) & "?", sFileNotFound(language), MessageBoxButtons.YesNo, MessageBoxIcon.Question), MsgBoxResult)

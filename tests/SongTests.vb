@@ -108,18 +108,17 @@ Public Class SongTests
         Assert.AreEqual(lines, File.ReadAllText(Path.Combine(Dir, "rock.m3u")))
     End Sub
 
-    <Test> Public Sub PlayOffersAMissingSongFoundOnAnotherDriveRoot()
-        Dim song As String = MakeFile("music/a.mp3")
-        MakeFile("rock.m3u", "Q:" & song & vbLf & MakeFile("music/b.mp3"))
+    <Test> Public Sub PlayOffersEveryMissingSongFoundOnAnotherDriveRoot()
+        Dim songs() As String = {MakeFile("music/a.mp3"), MakeFile("music/c.mp3")}
+        MakeFile("rock.m3u", "Q:" & songs(0) & vbLf & MakeFile("music/b.mp3") & vbLf & "Q:" & songs(1))
         StartProgram()
         Main.lbCurrentPlaylist.SelectedItem = "b.mp3"
 
-        Answering(Sub() Press(Main.lbCurrentPlaylist, Keys.Enter), "Yes")
+        Answering(Sub() Press(Main.lbCurrentPlaylist, Keys.Enter), "Yes", "Yes")
 
-        Dim moved As String = File.ReadAllLines(Path.Combine(Dir, "rock.m3u"))(1)
-        StringAssert.StartsWith("Change root directory from", Boxes(0))
-        Assert.AreNotEqual("Q:" & song, moved)
-        Assert.IsTrue(File.Exists(moved))
+        Dim moved() As String = File.ReadAllLines(Path.Combine(Dir, "rock.m3u"))
+        StringAssert.StartsWith("Change root directory from", Boxes(1))
+        Assert.IsTrue(moved.All(Function(song) File.Exists(song)))
     End Sub
 
     <Test> Public Sub RelocateRewritesEveryPathWhenTheFirstSongIsThere()
