@@ -441,6 +441,7 @@ eof:                'Close the reader
         Me.TopMost = False 'Set Form1.TopMost to False because the InputBox should not be hidden by Form1 
         Dim newName As String = InputBox("", sRename(language), txCurrentPlaylist.Text)
         Me.TopMost = TopMostToolStripMenuItem.Checked 'Set Form1.TopMost back to last state
+        If newName = "" Then Exit Sub
         ' The old extension is added when missing, e.g. "Party" becomes "Party.wpl", so the save
         ' format stays the same.
         If Not Path.GetExtension(newName) = Ext Then newName = newName & Ext

@@ -97,6 +97,8 @@ Public Class PlaylistTests
         MakeFile("rock.m3u")
         StartProgram()
 
+        Answering(Sub() Main.RenameToolStripMenuItem.PerformClick(), "Cancel")
+        Assert.IsTrue(File.Exists(Path.Combine(Dir, "rock.m3u")))
         Answering(Sub() Main.RenameToolStripMenuItem.PerformClick(), "party")
 
         Assert.IsTrue(File.Exists(Path.Combine(Dir, "party.m3u")))
