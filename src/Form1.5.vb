@@ -363,7 +363,7 @@ eof:                'Close the reader
             CurrentPlaylist(i) = NewPart & Mid(CurrentPlaylist(i), 3, CurrentPlaylist(i).Length)
             i = i + 1
         End While
-        Savefile()
+        If Path.GetExtension(txCurrentPlaylist.Text) = ".m3u" Then SavefileM3U() Else Savefile()
     End Sub
     Private Sub BackgroundWorkerReloadPlaylists_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         ReloadMyPlaylists()

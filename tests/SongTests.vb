@@ -128,7 +128,8 @@ Public Class SongTests
 
         Answering(Sub() Main.RelocateToolStripMenuItem.PerformClick(), Mid(Dir, 1, 2), "OK")
 
-        CollectionAssert.AreEqual(songs, WplSongs(Path.Combine(Dir, "rock.wpl")))
+        CollectionAssert.AreEqual(songs, File.ReadAllLines(Path.Combine(Dir, "rock.m3u")))
+        Assert.IsFalse(File.Exists(Path.Combine(Dir, "rock.wpl")))
     End Sub
 
     <Test> Public Sub RelocateStopsWhenTheFirstSongIsNotThere()
