@@ -68,6 +68,7 @@ Partial Public Class Form1
                 .Close()
             End With
         Catch ex As Exception
+            If r IsNot Nothing Then r.Close()
             Me.showMessage(sCouldNotLoadFile(language) + ": " & ex.Message, sError(language), "warning")
         End Try
     End Sub
@@ -104,6 +105,7 @@ Partial Public Class Form1
                 .Close()
             End With
         Catch ex As Exception
+            If r IsNot Nothing Then r.Close()
             Me.showMessage(sCouldNotLoadFile(language) + ": " & ex.Message, "Error!", "warning")
         End Try
     End Sub
@@ -130,29 +132,31 @@ Partial Public Class Form1
             ' XmlTextWriter replaces an existing file. The title element receives the same string
             ' that was passed in as the file name.
             writer = New XmlTextWriter(ipCurrentPlaylist, utf8)
-            With writer
-                .Formatting = Formatting.Indented
-                .Indentation = 4
-                .WriteStartDocument()
-                .WriteStartElement("smil")
-                .WriteStartElement("head")
-                .WriteElementString("title", ipCurrentPlaylist)
-                .WriteEndElement()      ' </head>
-                .WriteStartElement("body")
-                .WriteStartElement("seq")
-                While i < (Playlist.Count - 1)
-                    If Playlist(i) <> "$empty" And Playlist(i) <> "" Then
-                        .WriteStartElement("media")
-                        .WriteAttributeString("src", Playlist(i))
-                        .WriteEndElement()      ' </media>
-                    End If
-                    i = i + 1
-                End While
-                .WriteEndElement()      ' </seq>
-                .WriteEndElement()      ' </body>
-                .WriteEndElement()      ' </smil>
-                .Close()
-            End With
+            Using writer
+                With writer
+                    .Formatting = Formatting.Indented
+                    .Indentation = 4
+                    .WriteStartDocument()
+                    .WriteStartElement("smil")
+                    .WriteStartElement("head")
+                    .WriteElementString("title", ipCurrentPlaylist)
+                    .WriteEndElement()      ' </head>
+                    .WriteStartElement("body")
+                    .WriteStartElement("seq")
+                    While i < (Playlist.Count - 1)
+                        If Playlist(i) <> "$empty" And Playlist(i) <> "" Then
+                            .WriteStartElement("media")
+                            .WriteAttributeString("src", Playlist(i))
+                            .WriteEndElement()      ' </media>
+                        End If
+                        i = i + 1
+                    End While
+                    .WriteEndElement()      ' </seq>
+                    .WriteEndElement()      ' </body>
+                    .WriteEndElement()      ' </smil>
+                    .Close()
+                End With
+            End Using
         Catch ex As Exception
             Me.showMessage(sCouldNotCreatePlaylist(language) + ": " & ex.Message, sError(language), "warning")
         End Try
@@ -163,17 +167,19 @@ Partial Public Class Form1
 
         Try
             file2 = New System.IO.StreamWriter(ipCurrentPlaylist)
+            Using file2
 
-            While i < (Playlist.Count - 1)
-                ' Deleted ("$empty") and blank slots are skipped. The StreamWriter overwrites the
-                ' file and writes UTF-8.
-                If Playlist(i) <> "$empty" And Playlist(i) <> "" Then
-                    file2.WriteLine(Playlist(i))
-                End If
-                i = i + 1
-            End While
+                While i < (Playlist.Count - 1)
+                    ' Deleted ("$empty") and blank slots are skipped. The StreamWriter overwrites the
+                    ' file and writes UTF-8.
+                    If Playlist(i) <> "$empty" And Playlist(i) <> "" Then
+                        file2.WriteLine(Playlist(i))
+                    End If
+                    i = i + 1
+                End While
 
-            file2.Close()
+                file2.Close()
+            End Using
         Catch ex As Exception
             Me.showMessage(sCouldNotCreatePlaylist(language) + ": " & ex.Message, sError(language), "warning")
 
@@ -218,6 +224,7 @@ Partial Public Class Form1
                 End With
                 Return j
             Catch ex As Exception
+                If r IsNot Nothing Then r.Close()
                 Return -1
             End Try
 

@@ -307,6 +307,7 @@ Partial Public Class Form1
         newForm.ShowDialog()
         TopMost = TopMostToolStripMenuItem.Checked
         result = newForm.txNewPlaylist.Text
+        newForm.Dispose()
         ' The name is rejected if, after trimming spaces and dots, it is empty or just "wpl" or
         ' "m3u". Example: " .wpl " trims to "wpl".
         If result.Trim(" ", ".") = "" Or result.Trim(" ", ".") = "wpl" Or result.Trim(" ", ".") = "m3u" Then Exit Sub
@@ -417,6 +418,7 @@ weiter:
         TopMost = False
         newForm.Location = Me.Location
         newForm.ShowDialog()
+        newForm.Dispose()
         TopMost = TopMostToolStripMenuItem.Checked
 
         ' The settings are reread after the dialog closes. A missing or non-numeric colour stops

@@ -206,6 +206,7 @@ eof:                'Close the reader
                 ' gives 0 and the "not all exported" message.
                 NumTagesSongs = NumCopiedSongs
             Catch ex As Exception
+                If Xtr IsNot Nothing Then Xtr.Close()
                 NumTagesSongs = -1
             End Try
         ElseIf Path.GetExtension(txCurrentPlaylist.Text) = ".m3u" Then
