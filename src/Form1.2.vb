@@ -329,9 +329,9 @@ Partial Public Class Form1
                 End If
                 i = i + 1
             Loop
-            i = 0
         Catch ex As Exception
         End Try
+        i = 0
         Do Until lbMyPlaylists.Items.Count <= i
             ' myplaylists mirrors the list box using the same trailing-empty-slot rule, so it
             ' holds Count - 1 names.

@@ -106,11 +106,11 @@ Partial Public Class Form1
             For rowind = 0 To filepath.Length - 1
                 Try
                     ' Files other than .wpl and .m3u are skipped silently. File.Copy does not
-                    ' overwrite, so a name that already exists throws, and the catch ends the
-                    ' whole drop before ReloadMyPlaylists runs.
+                    ' overwrite, so a name that already exists throws; the catch reports it and
+                    ' the drop goes on with the next file.
                     If System.IO.Path.GetExtension(filepath(rowind)) = ".wpl" Or System.IO.Path.GetExtension(filepath(rowind)) = ".m3u" Then System.IO.File.Copy(filepath(rowind), System.IO.Path.Combine(playlistPath, System.IO.Path.GetFileName(filepath(rowind))))
                 Catch ex As Exception
-                    Exit Sub
+                    showMessage(ex.Message, sError(language), "error")
                 End Try
             Next
             ReloadMyPlaylists()
@@ -241,8 +241,8 @@ eof:                'Close the reader
         End If
 
         ' Below 1 covers three cases: the playlist is missing, the XML failed, or no file was
-        ' newly copied.
-        If NumTagesSongs < 1 Then
+        ' newly copied. A song that failed to copy also counts as not exported.
+        If NumTagesSongs < 1 Or NumTagesSongsHelp = -1 Then
             MessageBox.Show(sNotAllSongsExported(language) & ".", sError(language), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         Else

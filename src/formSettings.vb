@@ -231,7 +231,7 @@ Public Class formSettings
     End Sub
 
     Private Sub btColorOuterBG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btColorOuterBG.Click
-        ColorDialog1.Color = Form1.BackColor
+        ColorDialog1.Color = btColorOuterBG.BackColor
         ColorDialog1.ShowDialog()
         btColorOuterBG.BackColor = ColorDialog1.Color
     End Sub
