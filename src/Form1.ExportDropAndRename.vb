@@ -322,18 +322,18 @@ eof:                'Close the reader
 #Region "MOVE FORM"
     ''' <summary>
     ''' Left-dragging the client area moves the window. ReleaseCapture releases the mouse, and
-    ''' wParam 2 (HTCAPTION) makes Windows treat the press as a press on the title bar.
+    ''' wParam HT_CAPTION makes Windows treat the press as a press on the title bar.
     ''' </summary>
     Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         If e.Button = MouseButtons.Left Then
             ReleaseCapture()
-            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
         End If
     End Sub
     Private Sub MenuStrip1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MenuStrip1.MouseDown
         If e.Button = MouseButtons.Left Then
             ReleaseCapture()
-            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
         End If
     End Sub
 #End Region 'just moving the form

@@ -237,7 +237,7 @@ Partial Public Class Form1
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         showMessage( _
-                    "Playlist Manager 0.9.6 " & sBy(language) & " Jan Beispiel 2013." & vbCrLf & vbCrLf & sIdeaBy(language) & ": Tom Muster" & vbCrLf & "support@playlist-tool.example", _
+                    "Playlist Manager " & sVersion & " " & sBy(language) & " Jan Beispiel 2013." & vbCrLf & vbCrLf & sIdeaBy(language) & ": Tom Muster" & vbCrLf & "support@playlist-tool.example", _
                     sProgramInformation(language), _
                     "info")
     End Sub
