@@ -129,10 +129,8 @@ Partial Public Class Form1
         Dim NumTagesSongsHelp As Integer
         NumTagesSongsHelp = 0
         Dim NumCopiedSongs As Integer
-        Dim Progressparam As NumCopiedSongsParameter
 
         Dim Xtr As XmlReader
-        Dim scannedString As String
 
         If FileIO.FileSystem.FileExists(System.IO.Path.Combine(playlistPath, txCurrentPlaylist.Text)) = False Then
             NumTagesSongs = -1
@@ -171,11 +169,10 @@ Partial Public Class Form1
 
                                                         ' Allow the UI to repaint before performing the next bit of work.
                                                         NumCopiedSongs += 1
-                                                        Progressparam.NumSongs = NumCopiedSongs
                                                         ' The argument is a song count, not a percentage.
                                                         ' ReportProgress only works with
                                                         ' WorkerReportsProgress enabled on the component.
-                                                        BackgroundWorkerCopy.ReportProgress(Progressparam.NumSongs)
+                                                        BackgroundWorkerCopy.ReportProgress(NumCopiedSongs)
                                                     End If
                                                 Catch ex As Exception
                                                     ' A failed copy skips that song only. The loop goes
@@ -216,15 +213,13 @@ eof:                'Close the reader
             ' Every line is treated as a path. Lines such as #EXTM3U fail in File.Copy and are
             ' swallowed by the catch.
             For Each nowLineM3U As String In allLinesM3U
-                scannedString = nowLineM3U
                 Try
-                    If File.Exists(System.IO.Path.Combine(param.CopyDirname, System.IO.Path.GetFileName(scannedString))) = False Then
-                        System.IO.File.Copy(scannedString, System.IO.Path.Combine(param.CopyDirname, System.IO.Path.GetFileName(scannedString)))
+                    If File.Exists(System.IO.Path.Combine(param.CopyDirname, System.IO.Path.GetFileName(nowLineM3U))) = False Then
+                        System.IO.File.Copy(nowLineM3U, System.IO.Path.Combine(param.CopyDirname, System.IO.Path.GetFileName(nowLineM3U)))
 
                         ' Allow the UI to repaint before performing the next bit of work.
                         NumCopiedSongs += 1
-                        Progressparam.NumSongs = NumCopiedSongs
-                        BackgroundWorkerCopy.ReportProgress(Progressparam.NumSongs)
+                        BackgroundWorkerCopy.ReportProgress(NumCopiedSongs)
 
                     End If
 
@@ -470,9 +465,5 @@ eof:                'Close the reader
     ''' </summary>
     Public Structure CopyDirParameter
         Public CopyDirname As String
-    End Structure
-
-    Public Structure NumCopiedSongsParameter
-        Public NumSongs As Integer
     End Structure
 End Class
