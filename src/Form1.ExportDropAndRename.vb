@@ -417,7 +417,7 @@ eof:                'Close the reader
 
             start(Path.Combine(playlistPath, txCurrentPlaylist.Text))
         Catch ex As Exception
-            showMessage(sErrorWhileProcessiong(language) & ": " & ex.Message, sError(language), "warning")
+            showMessage(sErrorWhileProcessing(language) & ": " & ex.Message, sError(language), "warning")
         End Try
         autosafe = False
     End Sub

@@ -654,7 +654,7 @@ Partial Public Class Form1
 
             start(Path.Combine(playlistPath, txCurrentPlaylist.Text))
         Catch ex As Exception
-            Me.showMessage(sErrorWhileProcessiong(language) + ": " & ex.Message, sError(language), "warning")
+            Me.showMessage(sErrorWhileProcessing(language) + ": " & ex.Message, sError(language), "warning")
         End Try
 
         autosafe = False

@@ -247,11 +247,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub VirtualKeyboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VirtualKeyboardToolStripMenuItem.Click
-        Dim sytem32 As String
+        Dim system32 As String
 
-        sytem32 = Environment.GetFolderPath(Environment.SpecialFolder.System)
+        system32 = Environment.GetFolderPath(Environment.SpecialFolder.System)
         Try
-            System.Diagnostics.Process.Start(Path.Combine(sytem32, "osk.exe"))
+            System.Diagnostics.Process.Start(Path.Combine(system32, "osk.exe"))
         Catch ex As Exception
             MessageBox.Show("Could not run virtual keyboard: " & ex.Message, sError(language), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -96,7 +96,7 @@ Partial Public Class Form1
     Public sCouldNotOpenFolder(2) As String
     Public sDelete(2) As String
     Public sCouldNotDeleteFile(2) As String
-    Public sErrorWhileProcessiong(2) As String
+    Public sErrorWhileProcessing(2) As String
     Public sPlaylistnameIsEmpty(2) As String
     Public sPlaylist(2) As String
     Public sSaved(2) As String
