@@ -123,17 +123,17 @@ Partial Public Class Form1
 
         Dim param As CopyDirParameter = e.Argument
 
-        ' NumTagesSongs is the final result: -1 when the playlist file is missing or the XML
+        ' NumExportedSongs is the final result: -1 when the playlist file is missing or the XML
         ' cannot be read, otherwise the number of newly copied songs.
-        Dim NumTagesSongs As Integer
-        Dim NumTagesSongsHelp As Integer
-        NumTagesSongsHelp = 0
+        Dim NumExportedSongs As Integer
+        Dim CopyError As Integer
+        CopyError = 0
         Dim NumCopiedSongs As Integer
 
         Dim Xtr As XmlReader
 
         If FileIO.FileSystem.FileExists(System.IO.Path.Combine(playlistPath, txCurrentPlaylist.Text)) = False Then
-            NumTagesSongs = -1
+            NumExportedSongs = -1
         ElseIf Path.GetExtension(txCurrentPlaylist.Text) = ".wpl" Then
 
             Try
@@ -177,7 +177,7 @@ Partial Public Class Form1
                                                 Catch ex As Exception
                                                     ' A failed copy skips that song only. The loop goes
                                                     ' on with the next src.
-                                                    NumTagesSongsHelp = -1
+                                                    CopyError = -1
                                                 End Try
 
                                                 ' Cancellation is checked after each src attribute.
@@ -201,10 +201,10 @@ eof:                'Close the reader
                 End With
                 ' Only newly copied files are counted, so exporting again into the same folder
                 ' gives 0 and the "not all exported" message.
-                NumTagesSongs = NumCopiedSongs
+                NumExportedSongs = NumCopiedSongs
             Catch ex As Exception
                 If Xtr IsNot Nothing Then Xtr.Close()
-                NumTagesSongs = -1
+                NumExportedSongs = -1
             End Try
         ElseIf Path.GetExtension(txCurrentPlaylist.Text) = ".m3u" Then
             ' Not inside a Try. A read failure ends DoWork, and BackgroundWorker passes the
@@ -224,7 +224,7 @@ eof:                'Close the reader
                     End If
 
                 Catch ex As Exception
-                    NumTagesSongsHelp = -1
+                    CopyError = -1
                 End Try
                 If BackgroundWorkerCopy.CancellationPending Then
                     e.Cancel = True
@@ -232,16 +232,16 @@ eof:                'Close the reader
                 End If
 
             Next
-            NumTagesSongs = NumCopiedSongs
+            NumExportedSongs = NumCopiedSongs
         End If
 
         ' Below 1 covers three cases: the playlist is missing, the XML failed, or no file was
         ' newly copied. A song that failed to copy also counts as not exported.
-        If NumTagesSongs < 1 Or NumTagesSongsHelp = -1 Then
+        If NumExportedSongs < 1 Or CopyError = -1 Then
             MessageBox.Show(sNotAllSongsExported(language) & ".", sError(language), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         Else
-            MessageBox.Show(NumTagesSongs.ToString & " " & sXfilesCopiedTo(language) & " " & param.CopyDirname & " " & sSuccessfullyCopied(language) & ".", "Info!", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            MessageBox.Show(NumExportedSongs.ToString & " " & sXfilesCopiedTo(language) & " " & param.CopyDirname & " " & sSuccessfullyCopied(language) & ".", "Info!", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
 
         Try

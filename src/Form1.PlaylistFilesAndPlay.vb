@@ -163,22 +163,22 @@ Partial Public Class Form1
     End Sub
     Private Sub M3UWriter(ByVal ipCurrentPlaylist As String, ByVal Playlist() As String)
         Dim i As Integer
-        Dim file2 As System.IO.StreamWriter
+        Dim writer As System.IO.StreamWriter
 
         Try
-            file2 = New System.IO.StreamWriter(ipCurrentPlaylist)
-            Using file2
+            writer = New System.IO.StreamWriter(ipCurrentPlaylist)
+            Using writer
 
                 While i < (Playlist.Count - 1)
                     ' Deleted ("$empty") and blank slots are skipped. The StreamWriter overwrites the
                     ' file and writes UTF-8.
                     If Playlist(i) <> "$empty" And Playlist(i) <> "" Then
-                        file2.WriteLine(Playlist(i))
+                        writer.WriteLine(Playlist(i))
                     End If
                     i = i + 1
                 End While
 
-                file2.Close()
+                writer.Close()
             End Using
         Catch ex As Exception
             Me.showMessage(sCouldNotCreatePlaylist(language) + ": " & ex.Message, sError(language), "warning")

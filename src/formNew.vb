@@ -2,7 +2,7 @@ Public Class formNew
     ''' <summary>
     ''' Also empty when nothing was typed, so this value alone cannot tell that from Escape.
     ''' </summary>
-    Public ReadOnly Property myVar() As String
+    Public ReadOnly Property PlaylistName() As String
         Get
             Return txNewPlaylist.Text
         End Get
@@ -10,8 +10,8 @@ Public Class formNew
 
     Private Sub txNewPlaylist_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txNewPlaylist.KeyDown
         If e.KeyCode = Keys.Enter Then Me.Close()
-        ' Clearing before Close leaves myVar empty, which is how Escape differs from Enter or the
-        ' button.
+        ' Clearing before Close leaves PlaylistName empty, which is how Escape differs from Enter or
+        ' the button.
         If e.KeyCode = Keys.Escape Then txNewPlaylist.Text = "" : Me.Close()
     End Sub
 

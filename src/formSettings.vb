@@ -150,7 +150,7 @@ Public Class formSettings
     ''' Resets only the controls. Nothing is stored until Save, and the folder and player paths are
     ''' kept.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRestoreSettings.Click
+    Private Sub btRestoreSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRestoreSettings.Click
         btColorOuterBG.BackColor = Color.DarkSlateGray
         btColorInnerBG.BackColor = Color.Lavender
         btColorInnerFG.BackColor = Color.Black
