@@ -5,13 +5,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "DECLARATIONS"
-#End Region
-#Region "DLL IMPORTS"
-#End Region
-#Region "DECLARE LANGUAGES"
-#End Region
-#Region "NETWORK STUFF"
+#Region "EXPORT AND HELP"
     Private Sub ExportSongsToToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ExportSongsToToolStripMenuItem.Click
         ' Or evaluates both sides, so CheckPlaylist runs even when no playlist name is set. A
         ' count below 1 is treated as empty.
@@ -63,7 +57,7 @@ Partial Public Class Form1
         frm.Location = Me.Location
         frm.Show()
     End Sub
-#End Region 'SHOW HELP
+#End Region
     Private Sub txFilter2_Resize(sender As Object, e As System.EventArgs) Handles txFilter2.Resize
         btClearFilter2.SetBounds(txFilter2.Location.X + txFilter2.Width - btClearFilter2.Width, txFilter2.Location.Y, btClearFilter2.Width, txFilter2.Height)
     End Sub
