@@ -18,7 +18,7 @@ Partial Public Class Form1
         FolderBrowserDialog1.RootFolder = Environment.SpecialFolder.MyComputer
         FolderBrowserDialog1.ShowDialog()
         ' The dialog result is not checked, so only an empty SelectedPath ends the export here.
-        Dim copyDirname As String = FolderBrowserDialog1.SelectedPath.ToString
+        Dim copyDirname As String = FolderBrowserDialog1.SelectedPath
         If copyDirname = "" Then
             Exit Sub
         Else
